@@ -694,9 +694,9 @@ Public Class Form1
             End If
         Catch
         End Try
-        ' With no selection IndexOf returns -1 and the method stops here. If two entries hold the
-        ' same text, IndexOf finds the first of them, which need not be the one just saved.
-        Dim index = ListBox1.Items.IndexOf(ListBox1.SelectedItem)
+        ' With no selection SelectedIndex is -1 and the method stops here. If two entries hold the
+        ' same text, the IndexOf below finds the first of them, which need not be the one just saved.
+        Dim index = ListBox1.SelectedIndex
         If index < 0 Then
             Exit Sub
         End If
