@@ -37,7 +37,7 @@ Public Class Form1
         ' every later entry moves up one position and no longer sits at the index of its offset.
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 ' This is the first slot. Each later block adds 240: 18151357, 18151597, and so on
                 ' up to 18158317 for slot 30 (18151117 + 240 * 30).
@@ -51,7 +51,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18151357, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -62,7 +62,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18151597, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -73,7 +73,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18151837, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -84,7 +84,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18152077, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -95,7 +95,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18152317, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -106,7 +106,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18152557, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -117,7 +117,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18152797, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -128,7 +128,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18153037, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -139,7 +139,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18153277, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -150,7 +150,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18153517, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -161,7 +161,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18153757, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -172,7 +172,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18153997, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -183,7 +183,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18154237, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -194,7 +194,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18154477, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -205,7 +205,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18154717, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -216,7 +216,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18154957, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -227,7 +227,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18155197, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -238,7 +238,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18155437, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -249,7 +249,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18155677, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -260,7 +260,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18155917, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -271,7 +271,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18156157, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -282,7 +282,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18156397, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -293,7 +293,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18156637, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -304,7 +304,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18156877, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -315,7 +315,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18157117, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -326,7 +326,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18157357, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -337,7 +337,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18157597, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -348,7 +348,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18157837, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -359,7 +359,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18158077, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -370,7 +370,7 @@ Public Class Form1
         End Try
         Try
             Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(waduh.Length) {}
+            Dim hargainiseh As Byte() = New Byte(239) {}
             Using rdr As BinaryReader = New BinaryReader(waduh)
                 waduh.Seek(18158317, SeekOrigin.Begin)
                 hargainiseh = rdr.ReadBytes(hargainiseh.Length)
@@ -418,8 +418,7 @@ Public Class Form1
                 bw.Write(0)
                 fs.Close()
                 bw.Close()
-                ' On any failure the empty Catch skips this box, so a missing "OK" is the only
-                ' sign that the write did not happen.
+                ' On any failure the Catch below shows the error instead of this box.
                 MsgBox("OK")
             ElseIf ListBox1.SelectedIndex = 1 Then
                 Dim fs As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
@@ -692,25 +691,26 @@ Public Class Form1
                 bw.Close()
                 MsgBox("OK")
             End If
-        Catch
+        Catch ex As Exception
+            ' The list keeps the old name, as the file does.
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
-        ' With no selection SelectedIndex is -1 and the method stops here. If two entries hold the
-        ' same text, the IndexOf below finds the first of them, which need not be the one just saved.
+        ' With no selection SelectedIndex is -1 and the method stops here.
         Dim index = ListBox1.SelectedIndex
         If index < 0 Then
             Exit Sub
         End If
         Dim item = ListBox1.Items.Item(index)
-        Dim itemIndex = ListBox1.Items.IndexOf(item)
+        Dim itemIndex = index
         Dim newName As String
         ' Read before the list changes, because the SelectedIndexChanged handler copies the
         ' selected item into TextBox1. Reading after the Remove could pick up that rewrite instead
         ' of the typed name.
         newName = TextBox1.Text
         ' Removing and inserting at the same position replaces the shown text while keeping list
-        ' positions aligned with the slot offsets. Remove takes out the first entry equal to the
-        ' selected item.
-        ListBox1.Items.Remove(ListBox1.SelectedItem)
+        ' positions aligned with the slot offsets, also where another entry holds the same text.
+        ListBox1.Items.RemoveAt(itemIndex)
         ListBox1.Items.Insert(itemIndex, newName)
 
     End Sub

@@ -91,7 +91,7 @@ Public Class Form1Tests
         Open(path)
         Assert.AreEqual(31, form.ListBox1.Items.Count)
         For slot = 0 To 30
-            StringAssert.StartsWith(OldName(slot) & "#", form.ListBox1.Items(slot).ToString())
+            Assert.AreEqual(OldName(slot).PadRight(240, "#"c), form.ListBox1.Items(slot))
         Next
         Assert.AreEqual(path, form.Label4.Text)
         Assert.IsTrue(form.Button2.Enabled)
@@ -130,6 +130,18 @@ Public Class Form1Tests
         Assert.AreEqual(31, form.ListBox1.Items.Count)
         Assert.AreEqual("New", form.ListBox1.Items(5))
         StringAssert.StartsWith(OldName(6), form.ListBox1.Items(6).ToString())
+    End Sub
+
+    <Test>
+    Public Sub SaveToAFileThatIsGoneShowsTheErrorAndKeepsTheList()
+        Open(path)
+        form.ListBox1.SelectedIndex = 5
+        form.TextBox1.Text = "New"
+        File.Delete(path)
+        Dim boxes = Answer(Sub(box) box.Close())
+        form.Button2.PerformClick()
+        Assert.AreEqual(1, boxes.Count)
+        Assert.AreEqual(OldName(5).PadRight(240, "#"c), form.ListBox1.Items(5))
     End Sub
 
     <Test>
