@@ -36,347 +36,347 @@ Public Class Form1
         ' slot. A cancelled dialog therefore leaves the list empty. If a single slot is dropped,
         ' every later entry moves up one position and no longer sits at the index of its offset.
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
                 ' This is the first slot. Each later block adds 240: 18151357, 18151597, and so on
                 ' up to 18158317 for slot 30 (18151117 + 240 * 30).
-                waduh.Seek(18151117, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+                fs.Seek(18151117, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
             ' Decoded as UTF-8, the same encoding Button2_Click uses to write.
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18151357, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18151357, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18151597, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18151597, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18151837, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18151837, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18152077, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18152077, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18152317, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18152317, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18152557, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18152557, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18152797, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18152797, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18153037, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18153037, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18153277, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18153277, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18153517, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18153517, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18153757, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18153757, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18153997, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18153997, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18154237, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18154237, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18154477, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18154477, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18154717, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18154717, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18154957, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18154957, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18155197, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18155197, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18155437, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18155437, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18155677, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18155677, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18155917, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18155917, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18156157, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18156157, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18156397, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18156397, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18156637, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18156637, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18156877, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18156877, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18157117, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18157117, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18157357, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18157357, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18157597, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18157597, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18157837, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18157837, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18158077, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18158077, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         Try
-            Dim waduh As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
-            Dim hargainiseh As Byte() = New Byte(239) {}
-            Using rdr As BinaryReader = New BinaryReader(waduh)
-                waduh.Seek(18158317, SeekOrigin.Begin)
-                hargainiseh = rdr.ReadBytes(hargainiseh.Length)
+            Dim fs As System.IO.FileStream = System.IO.File.OpenRead(OpenFileDialog1.FileName)
+            Dim nameBytes As Byte() = New Byte(239) {}
+            Using rdr As BinaryReader = New BinaryReader(fs)
+                fs.Seek(18158317, SeekOrigin.Begin)
+                nameBytes = rdr.ReadBytes(nameBytes.Length)
             End Using
-            ListBox1.Items.Add(Encoding.UTF8.GetString(hargainiseh))
-            waduh.Close()
+            ListBox1.Items.Add(Encoding.UTF8.GetString(nameBytes))
+            fs.Close()
         Catch
         End Try
         ' The controls are turned on here and turned back off below when no file was chosen. That
