@@ -701,8 +701,6 @@ Public Class Form1
         If index < 0 Then
             Exit Sub
         End If
-        Dim item = ListBox1.Items.Item(index)
-        Dim itemIndex = index
         Dim newName As String
         ' Read before the list changes, because the SelectedIndexChanged handler copies the
         ' selected item into TextBox1. Reading after the Remove could pick up that rewrite instead
@@ -710,8 +708,8 @@ Public Class Form1
         newName = TextBox1.Text
         ' Removing and inserting at the same position replaces the shown text while keeping list
         ' positions aligned with the slot offsets, also where another entry holds the same text.
-        ListBox1.Items.RemoveAt(itemIndex)
-        ListBox1.Items.Insert(itemIndex, newName)
+        ListBox1.Items.RemoveAt(index)
+        ListBox1.Items.Insert(index, newName)
 
     End Sub
     ''' <summary>
