@@ -398,7 +398,7 @@ Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Encoded once for every branch. UTF-8 takes one byte per ASCII character and up to four
         ' for others, so "é" costs 2 bytes. The slot limit below counts bytes, not characters.
-        Dim data As Byte() = UTF8Encoding.UTF8.GetBytes(TextBox1.Text)
+        Dim data As Byte() = Encoding.UTF8.GetBytes(TextBox1.Text)
         Try
             ' Position i writes at 18151117 + 240 * i, the same offsets the open handler reads.
             ' With no selection SelectedIndex is -1, no branch matches and nothing is written.
